@@ -166,7 +166,7 @@ Partial Class Form1
         '
         Me.Label1.Location = New System.Drawing.Point(34, 24)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(350, 13)
+        Me.Label1.Size = New System.Drawing.Size(350, 20)
         Me.Label1.Text = "Label1"
         '
         'GroupBox5

@@ -1,0 +1,49 @@
+''' <summary>
+''' The rules that the jobs rest on: how fields are encoded for the reader, how a hex file is read,
+''' and the binary strings that the parsing goes through.
+''' </summary>
+Public Class RuleTests
+
+    <Fact>
+    Sub FieldsAreEncodedForTheReaderAndDecodedBack()
+        Dim f = StartForm1()
+        Dim pad = Chr(255)
+        Assert.Equal(Chr(13) & StrDup(9, pad), f.ConvertControl("^M"))
+        Assert.Equal(Chr(17) & Chr(18) & Chr(19) & Chr(20) & "|`" & StrDup(4, pad), f.ConvertControl("^Q^R^S^T|`"))
+        Assert.Equal("0123456789", f.ConvertControl("0123456789"))
+
+        ' Padding is dropped wherever it stands, and bytes below 32 come back as ^ pairs.
+        SetProgramMode()
+        Dim raw() As Byte = {27, &HFF, Asc("x"), 31, &HFF, &HFF, &HFF, &HFF, &HFF, Asc("y")}
+        For i = 0 To 9
+            f.WriteEEprom(raw(i), 90 + i)
+        Next
+        ResetProgramMode()
+        f.LoadFromMSR.PerformClick()
+        Assert.Equal("^[x^_y", f.TrackSeparator.Text)
+    End Sub
+
+    <Fact>
+    Sub GetFileDataFillsGapsWithFF()
+        Dim hex = IO.Path.GetTempFileName()
+        IO.File.WriteAllLines(hex, {":020000020000FC", ":0400000001020304F2", ":02001000AABB89", ":00000001FF"})
+        Try
+            GetFileData(hex)
+        Finally
+            IO.File.Delete(hex)
+        End Try
+
+        Dim expected = {1, 2, 3, 4}.Concat(Enumerable.Repeat(255, 12)).Concat({&HAA, &HBB})
+        Assert.Equal(expected, Filedata.Cast(Of Object).Select(Function(b) CInt(b)))
+    End Sub
+
+    <Fact>
+    Sub BinaryStringsConvertBothWays()
+        Assert.Equal("00000101", DecimaltoBinary(5))
+        Assert.Equal("0100101100", DecimaltoBinary(300))
+        Assert.Equal(31, BinarytoDecimal("00011111"))
+        Assert.Equal(300, BinarytoDecimal(DecimaltoBinary(300)))
+        Assert.Equal(&HAB, BinarytoDecimal(StringToBinary("aB")))
+    End Sub
+
+End Class

@@ -1,0 +1,63 @@
+''' <summary>
+''' The jobs on the settings tabs that need no reader.
+''' </summary>
+Public Class SettingsTests
+
+    <Fact>
+    Sub EmulationFillsItsDefaultsAlsoWhenClickedWhileChecked()
+        Dim f = StartForm1()
+
+        f.OPOS.PerformClick()
+        Assert.Equal("^Q^R^S^T", f.MSRDataPreamble.Text)
+        Assert.Equal("^[", f.TrackSeparator.Text)
+        f.MSRDataPreamble.Text = "x"
+        f.Delay.SelectedIndex = 9
+        f.OPOS.PerformClick()
+        Assert.Equal("^Q^R^S^T", f.MSRDataPreamble.Text)
+        Assert.Equal(3, f.Delay.SelectedIndex)
+
+        f.Normal.PerformClick()
+        Assert.Equal("", f.MSRDataPreamble.Text)
+        Assert.Equal("^M", f.EndofDataTerminator.Text)
+        f.TrackSeparator.Text = "x"
+        f.Track1.Checked = False
+        f.Normal.PerformClick()
+        Assert.Equal("", f.TrackSeparator.Text)
+        Assert.True(f.Track1.Checked)
+        Assert.Equal("||||||`", f.iButtonLiftOff.Text)
+    End Sub
+
+    <Fact>
+    Sub ClearAdvancedDataEmptiesTheThirteenFields()
+        Dim f = StartForm1()
+        f.TabControl1.SelectedIndex = 1
+
+        f.btnClearAll.PerformClick()
+
+        Dim fields = f.GroupBox9.Controls.Cast(Of Control).SelectMany(Function(g) g.Controls.OfType(Of TextBox)).ToList()
+        Assert.Equal(13, fields.Count)
+        Assert.All(fields, Sub(t) Assert.Equal("", t.Text))
+    End Sub
+
+    <Fact>
+    Sub OKReturnsToBasicSettings()
+        Dim f = StartForm1()
+        f.TabControl1.SelectedIndex = 1
+
+        f.btnOK.PerformClick()
+
+        Assert.Equal(0, f.TabControl1.SelectedIndex)
+    End Sub
+
+    <Fact>
+    Sub FirmwareTabHidesTheLoadAndSaveButtonsAndTheOthersShowThem()
+        Dim f = StartForm1()
+        Dim buttons = {f.LoadFromFile, f.SaveToFile, f.LoadFromMSR, f.SaveToMSR}
+
+        f.TabControl1.SelectedIndex = 2
+        Assert.All(buttons, Sub(b) Assert.False(b.Visible))
+        f.TabControl1.SelectedIndex = 1
+        Assert.All(buttons, Sub(b) Assert.True(b.Visible))
+    End Sub
+
+End Class
