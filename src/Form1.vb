@@ -241,7 +241,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Button6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Button6.KeyPress
         CheckEsc(e.KeyChar)
 
     End Sub

@@ -40,13 +40,18 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Sub OKReturnsToBasicSettings()
+    Sub OKAndEscapeOnTheAdvancedButtonsReturnToBasicSettings()
         Dim f = StartForm1()
         f.TabControl1.SelectedIndex = 1
-
         f.btnOK.PerformClick()
-
         Assert.Equal(0, f.TabControl1.SelectedIndex)
+
+        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each b In f.GroupBox9.Controls.Cast(Of Control).SelectMany(Function(g) g.Controls.OfType(Of Button)).Concat({f.btnOK})
+            f.TabControl1.SelectedIndex = 1
+            onKeyPress.Invoke(b, {New KeyPressEventArgs(Chr(27))})
+            Assert.True(f.TabControl1.SelectedIndex = 0, b.Name)
+        Next
     End Sub
 
     <Fact>
