@@ -249,6 +249,7 @@ Partial Class Form1
         '
         'Delay
         '
+        Me.Delay.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.Delay.Location = New System.Drawing.Point(33, 37)
         Me.Delay.Name = "Delay"
         Me.Delay.Size = New System.Drawing.Size(88, 23)

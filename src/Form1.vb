@@ -303,6 +303,7 @@ Public Class Form1
     Private Sub LoadfromFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadFromFile.Click
 
         Dim junk As String, Lg As Byte, bytedata As String, t As Byte
+        Dim errBeepData As String = "", beepData As String = ""
 
 
         OpenFileDialog1.FileName = ""
@@ -320,17 +321,9 @@ Public Class Form1
             bytedata = Mid(junk, 1, Lg)
             Select Case bytedata
                 Case "errbeep"
-                    If Mid(junk, Lg + 2) = "yes" Then
-                        ErrBeepOn.Checked = True
-                    Else
-                        ErrBeepOff.Checked = True
-                    End If
+                    errBeepData = Mid(junk, Lg + 2)
                 Case "beep"
-                    If Mid(junk, Lg + 2) = "yes" Then
-                        BeepOn.Checked = True
-                    Else
-                        BeepOff.Checked = True
-                    End If
+                    beepData = Mid(junk, Lg + 2)
                 Case "emulation"
                     If Mid(junk, Lg + 2) = "normal" Then
                         Normal.Checked = True
@@ -372,6 +365,18 @@ Public Class Form1
 
             End Select
         Next t
+        ' The beeps are set after the loop, since the emulation line's CheckedChanged handler turns
+        ' both on.
+        If errBeepData = "yes" Then
+            ErrBeepOn.Checked = True
+        Else
+            ErrBeepOff.Checked = True
+        End If
+        If beepData = "yes" Then
+            BeepOn.Checked = True
+        Else
+            BeepOff.Checked = True
+        End If
         ' The ten advanced fields follow the nine key lines as raw text, one per line, in the
         ' order SavetoFile writes them. They come after the emulation line, so they replace the
         ' defaults its CheckedChanged handler filled in.
@@ -692,22 +697,25 @@ Public Class Form1
         ead = 1
         ' ead starts at 1 and each read moves it on, so the order of these reads must match the
         ' order SaveToMSR writes them.
-        If ReadEEProm(ead, 1) = 1 Then
-            ErrBeepOn.Checked = True
-        Else
-            ErrBeepOff.Checked = True
-        End If
-
-        If ReadEEProm(ead, 1) = 1 Then
-            BeepOn.Checked = True
-        Else
-            BeepOff.Checked = True
-        End If
+        Dim errBeepData As Byte = ReadEEProm(ead, 1), beepData As Byte = ReadEEProm(ead, 1)
 
         If ReadEEProm(ead, 1) = 1 Then
             Normal.Checked = True
         Else
             OPOS.Checked = True
+        End If
+
+        ' The beeps are set after the emulation, whose CheckedChanged handler turns both on.
+        If errBeepData = 1 Then
+            ErrBeepOn.Checked = True
+        Else
+            ErrBeepOff.Checked = True
+        End If
+
+        If beepData = 1 Then
+            BeepOn.Checked = True
+        Else
+            BeepOff.Checked = True
         End If
 
         ' This flag is stored inverted: 1 means LRC off.

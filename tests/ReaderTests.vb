@@ -7,7 +7,9 @@ Public Class ReaderTests
     <Fact>
     Sub SaveSettingsToMSRThenRetrieveGivesBackWhatTheFormHeld()
         Dim f = StartForm1()
+        f.OPOS.PerformClick()
         f.BeepOff.Checked = True
+        f.ErrBeepOff.Checked = True
         f.LRC.Checked = True
         f.Track2.Checked = False
         f.Delay.SelectedIndex = 17
@@ -18,7 +20,9 @@ Public Class ReaderTests
         f.Normal.PerformClick()
         f.LoadFromMSR.PerformClick()
 
+        Assert.True(f.OPOS.Checked)
         Assert.True(f.BeepOff.Checked)
+        Assert.True(f.ErrBeepOff.Checked)
         Assert.True(f.LRC.Checked)
         Assert.False(f.Track2.Checked)
         Assert.Equal(17, f.Delay.SelectedIndex)
