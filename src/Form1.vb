@@ -607,7 +607,7 @@ Public Class Form1
         For Each sdat2 In savedata2
             For c = 1 To 10
                 If ReadEEProm(j, 0) <> Asc(Mid(sdat2, c, 1)) Then
-                    If MsgBox("Verify ERROR  good = " & Asc(Mid(sdat2, c, 1)) & "  bad = " & Hex(ReadEEProm(j, 0)) & "     address = " & Hex(j), vbOKCancel) = vbCancel Then
+                    If MsgBox("Verify ERROR  good = " & Hex(Asc(Mid(sdat2, c, 1))) & "  bad = " & Hex(ReadEEProm(j, 0)) & "     address = " & Hex(j), vbOKCancel) = vbCancel Then
                         ResetProgramMode()
                         panel1.Hide()
                         FlagCancel = True
@@ -749,7 +749,9 @@ Public Class Form1
             Track3.Checked = False
         End If
 
-        Delay.SelectedIndex = ReadEEProm(ead, 1)
+        ' An erased delay byte (&HFF) is past the list's last index, 254, and leaves the list as it is.
+        Dim delayData As Byte = ReadEEProm(ead, 1)
+        If delayData < Delay.Items.Count Then Delay.SelectedIndex = delayData
 
         MSRDataPreamble.Text = GetEEPromString()
         MSRDataPostamble.Text = GetEEPromString()

@@ -47,8 +47,8 @@ Module Module1
     Public ScreenHeight As Integer = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height
     ''' <summary>
     ''' Parses Intel hex lines: byte count at chars 2-3, address at 4-7, record type at 8-9, data
-    ''' from char 10. The checksum is not read. The file must contain a line whose chars 8-11 are
-    ''' "01FF", because reading only stops there.
+    ''' from char 10. The checksum is not read. Reading stops at a line whose chars 8-11 are "01FF",
+    ''' or at the end of the file.
     ''' </summary>
     Public Sub GetFileData(ByVal FileName As String)
         Dim prevaddress As Decimal = 0
@@ -63,7 +63,7 @@ Module Module1
         s.Clear()
         Filedata.Clear()
 
-        Do
+        Do Until reader.EndOfStream
             info = reader.ReadLine()
             If Mid(info, 8, 4) = "01FF" Then
                 Exit Do
@@ -151,6 +151,12 @@ Module Module1
 
         Next
 
+        ' An odd last byte was loaded without advancing iter and iteration; its word still counts,
+        ' so its page is written below even when the pages before it are full.
+        If j2 Mod 2 = 1 Then
+            iteration = iteration + 1
+            iter = iter + 1
+        End If
 
         ' iter = 0 means the last full page was already written inside the loop.
         If iter = 0 Then
@@ -459,7 +465,7 @@ Module Module1
     Public Sub PollRdy()
 
 
-        Do While Sendtoatmelx(&HF0, &H0, &H0, &H0, "n") And &H1
+        Do While Sendtoatmelx(&HF0, &H0, &H0, &H0, "r") And &H1
         Loop
     End Sub
 
@@ -500,7 +506,7 @@ Module Module1
         If firstByte = 255 Then
             Form1.Label1.Text = "Firmware NOT PROGRAMMED"
 
-        ElseIf LCase(firmwarerev).IndexOfAny("firmware") <> -1 Then
+        ElseIf LCase(firmwarerev).IndexOf("firmware") <> -1 Then
             Form1.Label1.Text = firmwarerev
         Else
             Form1.Label1.Text = ""

@@ -21,7 +21,7 @@ Module Module3
         s.Clear()
         EEPromData.Clear()
 
-        Do
+        Do Until reader.EndOfStream
             info = reader.ReadLine()
             If Mid(info, 8, 4) = "01FF" Then
                 Exit Do

@@ -4,7 +4,8 @@
  * (ports 0x66 command and status, 0x62 data) and, behind the controller's registers, the card
  * reader's microcontroller with its serial programming interface, its flash, its EEPROM and the
  * one deed of its firmware that the utility relies on. Every answer is computed from what the
- * program wrote.
+ * program wrote. After a write the microcontroller is busy for the write's time: it answers the
+ * busy poll with 1 and ignores every other command until the time is up.
  *   J2UTIL_NO_MSR set: no reader answers (every byte clocked back is 0xFF).
  *   J2UTIL_IMAGE=file: flash and EEPROM are read from the file at load and written back to it
  *   after each write; unset, they live in memory only.
@@ -12,6 +13,7 @@
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
+#include <time.h>
 
 #define FLASH_SIZE 0x40000
 #define EEPROM_SIZE 0x400
@@ -33,6 +35,14 @@ static unsigned char ec_index, ec_out, ec_full;
 /* Microcontroller: the command's bytes so far, programming enabled, extended address. */
 static unsigned char cmd[4];
 static int nbytes, enabled, ext, running = 1;
+static double busy_until;
+
+static double now(void)
+{
+    struct timespec t;
+    clock_gettime(CLOCK_MONOTONIC, &t);
+    return t.tv_sec + t.tv_nsec / 1e9;
+}
 
 static void save(void)
 {
@@ -99,11 +109,14 @@ static unsigned char command(void)
         enabled = 1;
     if (!enabled)
         return cmd[2];
+    if (now() < busy_until)
+        return cmd[0] == 0xF0 ? 1 : 0xFF;
     switch (cmd[0]) {
     case 0xAC:
         if (cmd[1] == 0x80) {
             memset(flash, 0xFF, FLASH_SIZE);
             save();
+            busy_until = now() + 0.009;
         }
         break;
     case 0x40:
@@ -116,6 +129,7 @@ static unsigned char command(void)
             flash[f + i] &= page[i];
         memset(page, 0xFF, PAGE_BYTES);
         save();
+        busy_until = now() + 0.0045;
         break;
     case 0x4D:
         ext = cmd[2];
@@ -129,6 +143,7 @@ static unsigned char command(void)
     case 0xC0:
         eeprom[a % EEPROM_SIZE] = cmd[3];
         save();
+        busy_until = now() + 0.009;
         break;
     case 0xC1:
         eepage[cmd[2] % 4] = cmd[3];
@@ -137,6 +152,7 @@ static unsigned char command(void)
         memcpy(eeprom + (a % EEPROM_SIZE & ~3u), eepage, 4);
         memset(eepage, 0xFF, 4);
         save();
+        busy_until = now() + 0.009;
         break;
     case 0xF0:
         return 0;
