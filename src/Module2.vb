@@ -15,8 +15,7 @@ Module Module2
     <DllImport("j2util.dll")> Public Function Outpw(ByVal port As Short, ByVal data As Short) As Boolean
     End Function
     ''' <summary>
-    ''' 102 and &amp;H66 are the same port. Status bit &amp;H2 must clear before each following
-    ''' write.
+    ''' Status bit &amp;H2 must clear before each following write.
     ''' </summary>
     Public Sub WriteEC(ByVal index As Byte, ByVal data As Byte)
         Outp(102, &H81)
@@ -42,7 +41,7 @@ Module Module2
             Outp(102, &H80)
             timeout = 1
             Do
-                If Not (Inp(102) And &H2) Then Exit Do
+                If (Inp(102) And &H2) = 0 Then Exit Do
                 timeout = timeout + 1
             Loop While timeout <= 8192
             If timeout > 8192 Then Continue Do
@@ -52,7 +51,7 @@ Module Module2
             Outp(98, index)
             timeout = 1
             Do
-                If (Inp(&H66) And &H1) <> 0 Then Exit Do
+                If (Inp(102) And &H1) <> 0 Then Exit Do
                 timeout = timeout + 1
             Loop While timeout <= 8192
         Loop While timeout > 8192
