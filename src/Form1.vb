@@ -641,9 +641,9 @@ Public Class Form1
     End Sub
     ''' <summary>
     ''' Encodes a field for the reader. Each "^X" pair becomes the control character Asc(X) - 64,
-    ''' and other characters pass through unchanged. The result is padded with Chr(255) to exactly
-    ''' 10 characters. Example: "^M" gives Chr(13) followed by nine Chr(255), and "^Q^R^S^T" gives
-    ''' codes 17, 18, 19 and 20 followed by six padding bytes.
+    ''' and other characters, a "^" at the end among them, pass through unchanged. The result is
+    ''' padded with Chr(255) to exactly 10 characters. Example: "^M" gives Chr(13) followed by nine
+    ''' Chr(255), and "^Q^R^S^T" gives codes 17, 18, 19 and 20 followed by six padding bytes.
     ''' </summary>
     Function ConvertControl(ByVal data As String) As String
         Dim i As Byte
@@ -652,7 +652,7 @@ Public Class Form1
         Dim t As String
         Dim Ctrlval
         For i = 1 To data.Length
-            If Mid(data, i, 1) = "^" Then
+            If Mid(data, i, 1) = "^" And i < data.Length Then
                 t = Mid(data, i + 1, 1)
                 Ctrlval = Asc(t) - 64
                 returndata = returndata & Chr(Ctrlval)

@@ -11,6 +11,7 @@ Public Class RuleTests
         Assert.Equal(Chr(13) & StrDup(9, pad), f.ConvertControl("^M"))
         Assert.Equal(Chr(17) & Chr(18) & Chr(19) & Chr(20) & "|`" & StrDup(4, pad), f.ConvertControl("^Q^R^S^T|`"))
         Assert.Equal("0123456789", f.ConvertControl("0123456789"))
+        Assert.Equal("a^" & StrDup(8, pad), f.ConvertControl("a^"))
 
         ' Padding is dropped wherever it stands, and bytes below 32 come back as ^ pairs.
         SetProgramMode()
