@@ -51,8 +51,8 @@ Module Module1
     ''' or at the end of the file.
     ''' </summary>
     Public Sub GetFileData(ByVal FileName As String)
-        Dim prevaddress As Decimal = 0
-        Dim tempaddress As Decimal
+        Dim prevaddress As Integer = 0
+        Dim tempaddress As Integer
         Dim i As Integer
         Dim j As Integer
         Dim info As String
@@ -81,13 +81,13 @@ Module Module1
             ' Records must come in ascending address order. Only forward gaps are filled: a record
             ' ending at &H0010 followed by one at &H0020 adds 16 bytes of 255.
             If tempaddress <> prevaddress Then
-                For i = CInt(1) To CInt(tempaddress - prevaddress)
+                For i = 1 To tempaddress - prevaddress
                     Filedata.Add(255)
                     prevaddress = prevaddress + 1
                 Next
             End If
             j = BinarytoDecimal(StringToBinary(Mid(info, 2, 2)))
-            For i = CInt(0) To CInt(j - 1)
+            For i = 0 To j - 1
                 binaryText = StringToBinary(Mid(info, (i * 2) + 10, 2))
                 Filedata.Add(CByte(BinarytoDecimal(binaryText)))
                 prevaddress = prevaddress + 1
@@ -198,7 +198,7 @@ Module Module1
             End If
             Place1 = Place1 - 1
         Loop While Place1 >= 0
-        For i As Integer = 1 To CInt(tNibble.Length - 1)
+        For i As Integer = 1 To tNibble.Length - 1
             If tNibble.Length = 8 Then Exit For
             If Mid(tNibble, 1, 1) = "0" Then tNibble = Mid(tNibble, 2)
 
@@ -351,7 +351,7 @@ Module Module1
     ' ***************************************************************************
 
 
-    Public Function SetProgramMode() As Integer
+    Public Sub SetProgramMode()
         ' Sck is driven low before the pins become outputs, so no clock edge appears when they
         ' switch.
         SendSck(0)
@@ -380,7 +380,7 @@ Module Module1
             End If
         End If
 
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Only the first data byte of the record, at chars 10-11, is sent. It fits in a Byte because
@@ -389,8 +389,7 @@ Module Module1
     Public Sub LoadExtendedAddress(ByVal data As String)
 
         Dim s As String = StringToBinary(Mid(data, 10, 2))
-        Dim numBytes As String = CStr(BinarytoDecimal(s))
-        Sendtoatmelx(&H4D, &H0, CType(numBytes, Byte), &H0, "n")
+        Sendtoatmelx(&H4D, &H0, BinarytoDecimal(s), &H0, "n")
 
 
     End Sub

@@ -34,7 +34,7 @@ Module Module3
         For Each info In s
 
             numbytes = BinarytoDecimal(StringToBinary(Mid(info, 2, 2)))
-            For i = CInt(0) To CInt(numbytes - 1)
+            For i = 0 To numbytes - 1
                 binaryText = StringToBinary(Mid(info, (i * 2) + 10, 2))
                 EEPromData.Add(CByte(BinarytoDecimal(binaryText)))
             Next
