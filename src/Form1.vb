@@ -132,7 +132,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button6_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
+    Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
         ShowEdit(15, Me.iButtonLiftOff.Text, True, "iButton LiftOff")
 
     End Sub

@@ -474,27 +474,27 @@ Module Module1
     ''' </summary>
     Public Sub GetFirmwareRev()
         SetProgramMode()
-        Dim ByteRegister0 As Byte
+        Dim secondByte As Byte
 
-        Dim regByte As Byte
+        Dim wordAddress As Byte
 
         Dim firmwarerev As String = ""
 
-        regByte = &H40
+        wordAddress = &H40
         Dim firstByte As Byte
         Do
-            firstByte = Sendtoatmelx(&H20, &H0, regByte, &H0, "r")
+            firstByte = Sendtoatmelx(&H20, &H0, wordAddress, &H0, "r")
 
             If firstByte = 0 Or firstByte = 255 Then Exit Do
 
 
             firmwarerev = firmwarerev + Chr(firstByte)
 
-            ByteRegister0 = Sendtoatmelx(&H28, &H0, regByte, &H0, "r")
-            If ByteRegister0 = 0 Then Exit Do
-            firmwarerev = firmwarerev + Chr(ByteRegister0)
+            secondByte = Sendtoatmelx(&H28, &H0, wordAddress, &H0, "r")
+            If secondByte = 0 Then Exit Do
+            firmwarerev = firmwarerev + Chr(secondByte)
 
-            regByte = regByte + 1
+            wordAddress = wordAddress + 1
 
 
         Loop
